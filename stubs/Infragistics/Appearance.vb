@@ -1,0 +1,41 @@
+' Stand-in for the commercial Infragistics Windows Forms library: the appearance settings and
+' enum values that Form1's designer sets, held as plain properties. No renderer reads them.
+Namespace Infragistics.Win
+
+    Public Class Appearance
+        Public Property BackColor As Color
+        Public Property BackColor2 As Color
+        Public Property BackGradientStyle As GradientStyle
+        Public Property BackGradientAlignment As GradientAlignment
+        Public Property BorderColor As Color
+        Public Property ForeColor As Color
+        Public Property TextTrimming As TextTrimming
+        Public Property TextHAlignAsString As String
+    End Class
+
+    Public Enum UIElementBorderStyle
+        Solid
+        Dotted
+    End Enum
+
+    Public Enum DefaultableBoolean
+        [False]
+    End Enum
+
+    Public Enum GradientStyle
+        Vertical
+        Horizontal
+    End Enum
+
+    Public Enum GradientAlignment
+        Element
+    End Enum
+
+    Public Enum TextTrimming
+        EllipsisCharacter
+    End Enum
+
+    Public Enum HeaderStyle
+        WindowsXPCommand
+    End Enum
+End Namespace
