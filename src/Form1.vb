@@ -10,18 +10,18 @@ Public Class Form1
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim ds As New DataSet
 
-        Dim strTable As New DataTable()
-        strTable.Columns.Add("First", GetType(Long))
-        strTable.Columns.Add("Second", GetType(Long))
+        Dim table As New DataTable()
+        table.Columns.Add("First", GetType(Long))
+        table.Columns.Add("Second", GetType(Long))
         ' Both bounds are inclusive, giving 21 rows; row 3 holds 3 and 31.
         For I As Integer = 0 To 20
-            Dim r = strTable.NewRow
+            Dim r = table.NewRow
             r(0) = I
             r(1) = I * 10 + 1
-            strTable.Rows.Add(r)
+            table.Rows.Add(r)
         Next
 
-        ds.Tables.Add(strTable)
+        ds.Tables.Add(table)
 
         Me.UltraGrid1.DataSource = ds
     End Sub
