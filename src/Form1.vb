@@ -27,7 +27,7 @@ Public Class Form1
     End Sub
 
 
-    Protected Overridable Sub BaseSelectorGrid_InitializeRow(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeRowEventArgs) Handles UltraGrid1.InitializeRow
+    Protected Overridable Sub UltraGrid1_InitializeRow(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeRowEventArgs) Handles UltraGrid1.InitializeRow
         ' InitializeRow runs for each row, so the Exists check skips rows without a First column;
         ' here seven rows (0, 3, ..., 18) are shaded.
         If e.Row.Cells.Exists("First") AndAlso e.Row.Cells("First").Value Mod 3 = 0 Then
